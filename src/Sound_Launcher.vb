@@ -134,7 +134,8 @@ Public Class Sound_Launcher
     End Sub
 
     ''' <summary>
-    ''' Hides the 20 to 50 button layouts, leaving only the 10-button choices.
+    ''' Hides the 20 to 50 button layouts, leaving only the 10-button choices, and shows "Passer à
+    ''' la version complète", which opens ValidProg.
     ''' </summary>
     Private Function Lite()
         Dim ReturnCode As String = ""
@@ -148,7 +149,7 @@ Public Class Sound_Launcher
         ToolStripMenuItem_Ver_40.Visible = False
         ToolStripMenuItem_Ver_50.Visible = False
 
-        FullVersionToolStripMenuItem.Visible = False
+        FullVersionToolStripMenuItem.Visible = True
 
         Return ReturnCode
     End Function
