@@ -71,7 +71,6 @@ Friend Module Ui
     ''' </summary>
     Function Script(ByVal marker As String) As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".sh")
-        File.Delete(marker)
         File.WriteAllText(path, "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
         Process.Start("chmod", "+x " & path).WaitForExit()
         Return path.Replace("/", "\")
