@@ -598,7 +598,7 @@ Public Class Sound_Launcher
                     myButton.Anchor = AnchorStyles.Right
                     myButton.Anchor = AnchorStyles.Top
 
-                    TableLayoutPanel1.Controls.Add(myButton, nbbtnperrow, rownb)
+                    TableLayoutPanel1.Controls.Add(myButton, nbbtnperrow Mod nbcol, nbbtnperrow \ nbcol)
                     cpt = cpt + 1
 
                 Next

@@ -32,12 +32,15 @@ Public Class JobTests
                 Assert.Equal(10, main.TableLayoutPanel1.ColumnCount)
                 Assert.Equal(622, main.Width)
                 Assert.Equal(10, main.TableLayoutPanel1.Controls.Count)
+                Assert.Equal(New TableLayoutPanelCellPosition(9, 0), main.TableLayoutPanel1.GetPositionFromControl(GridButton(main, 10)))
 
                 main.ToolStripMenuItem_Ver_10.PerformClick()
                 Assert.Equal("10.v", My.Settings.Nb_Btn)
                 Assert.Equal(5, main.TableLayoutPanel1.ColumnCount)
                 Assert.Equal(322, main.Width)
                 Assert.Equal(10, main.TableLayoutPanel1.Controls.Count)
+                Assert.Equal(New TableLayoutPanelCellPosition(4, 0), main.TableLayoutPanel1.GetPositionFromControl(GridButton(main, 5)))
+                Assert.Equal(New TableLayoutPanelCellPosition(0, 1), main.TableLayoutPanel1.GetPositionFromControl(GridButton(main, 6)))
             End Sub)
     End Sub
 
