@@ -40,6 +40,7 @@ Public Class Assign_Sons
             End If
         Catch ex As Exception
             MessageBox.Show("Erreur lors de la création du fichier de configuration : " & ex.Message)
+            Exit Sub
         End Try
 
         Dim read As New System.IO.StreamReader(File)
@@ -51,7 +52,7 @@ Public Class Assign_Sons
             ' For example, "3//Rouge//Aucun//Intro" puts the number at 0, the colour at 2, the
             ' sound at 4 and the name at 6.
             Dim strArray() As String = Conf_Line.Split("/")
-            Dim int As Integer = strArray(0)
+            Dim int As Integer = Val(strArray(0))
 
             ' The Lite edition lists only buttons 1 to 10. Lines for higher numbers never reach
             ' the grid, so saving rewrites the file without them.
@@ -108,7 +109,7 @@ Public Class Assign_Sons
     End Sub
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
-        If Me.DataGridView1.Columns(e.ColumnIndex).Index = 3 Then
+        If e.RowIndex >= 0 AndAlso Me.DataGridView1.Columns(e.ColumnIndex).Index = 3 Then
             Dim iRow As Integer = Me.DataGridView1.Rows(e.RowIndex).Index
             Dim myStream As Stream = Nothing
             Dim openFileDialog1 As New OpenFileDialog()
@@ -147,8 +148,9 @@ Public Class Assign_Sons
     End Sub
 
     Private Sub Btn_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Save.Click
+        Dim write As System.IO.StreamWriter = Nothing
         Try
-            Dim write As New System.IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
+            write = New System.IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
             Dim conf_line As String
             For Each Row As DataGridViewRow In Me.DataGridView1.Rows
                 Dim Btn_Name As Object = Row.Cells(1).Value
@@ -160,7 +162,7 @@ Public Class Assign_Sons
 
                 ' The field order and the "//" separator must match what the Load handler parses.
                 conf_line = Row.Cells(0).Value & "//" & Row.Cells(2).Value & "//" & Row.Cells(3).Value & "//" & Btn_Name
-                write.WriteLine(conf_line, True)
+                write.WriteLine(conf_line)
             Next
             write.Close()
 
@@ -171,6 +173,7 @@ Public Class Assign_Sons
 
             Me.Close()
         Catch ex As Exception
+            If write IsNot Nothing Then write.Close()
             MessageBox.Show("Problème lors de l'enregistrement. Message d'erreur : " & ex.Message)
         End Try
     End Sub

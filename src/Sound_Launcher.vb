@@ -666,6 +666,7 @@ Public Class Sound_Launcher
             End While
             Fichier.Close()
         Catch ex As Exception
+            If Fichier IsNot Nothing Then Fichier.Close()
         End Try
 
         Return Sound_Color
@@ -700,6 +701,7 @@ Public Class Sound_Launcher
             End While
             Fichier.Close()
         Catch ex As Exception
+            If Fichier IsNot Nothing Then Fichier.Close()
         End Try
         Return Sound_Name
     End Function
@@ -733,6 +735,7 @@ Public Class Sound_Launcher
             End While
             Fichier.Close()
         Catch ex As Exception
+            If Fichier IsNot Nothing Then Fichier.Close()
         End Try
         Return Sound_Sons
     End Function

@@ -61,12 +61,14 @@ Public Class JobTests
                 grid.Rows(0).Cells(3).Value = "C:\Sons\intro.mp3"
                 grid.Rows(1).Cells(1).Value = ""
                 grid.Rows(1).Cells(3).Value = "C:\Sons\fin.wav"
+                grid.Rows(2).Cells(1).Value = "{Fin}"
                 Assign_Sons.Btn_Save.PerformClick()
 
                 written = File.ReadAllLines(ConfigFile)
                 Assert.Equal(10, written.Length)
                 Assert.Equal("1//Vert//C:\Sons\intro.mp3//Intro", written(0))
                 Assert.Equal("2//Défaut//C:\Sons\fin.wav//NoName", written(1))
+                Assert.Equal("3//Défaut//Aucun//{Fin}", written(2))
                 Assert.Equal(Color.Green, GridButton(main, 1).ForeColor)
                 Assert.Equal("Intro", main.ToolTip1.GetToolTip(GridButton(main, 1)))
                 Assert.Equal("C:\Sons\fin.wav", main.ToolTip1.GetToolTip(GridButton(main, 2)))
