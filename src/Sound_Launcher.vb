@@ -629,9 +629,7 @@ Public Class Sound_Launcher
     Function Recup_Color(ByVal Btn_Name As String)
         Dim Sound_Color As Color
         Dim ligne As String
-        Dim Fichier As System.IO.StreamReader
-        Dim cptr = 0
-        Dim champcolor As String
+        Dim Fichier As System.IO.StreamReader = Nothing
         Dim champ() As String
         Dim newBtn_Name As String
         Dim newColor As String
@@ -639,10 +637,8 @@ Public Class Sound_Launcher
             Fichier = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
             While Fichier.Peek <> -1
 
-                cptr = cptr + 1
                 ligne = Fichier.ReadLine()
-                champcolor = ligne
-                champ = champcolor.Split("/")
+                champ = ligne.Split("/")
                 newBtn_Name = "Btn" & champ(0)
                 newColor = champ(2)
 
@@ -678,9 +674,7 @@ Public Class Sound_Launcher
     Function Recup_Nom(ByVal Btn_Name As String)
         Dim Sound_Name As String = ""
         Dim ligne As String
-        Dim Fichier As System.IO.StreamReader
-        Dim cptr = 0
-        Dim champcolor As String
+        Dim Fichier As System.IO.StreamReader = Nothing
         Dim champ() As String
         Dim newBtn_Name As String
         Dim newName As String
@@ -688,10 +682,8 @@ Public Class Sound_Launcher
             Fichier = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
             While Fichier.Peek <> -1
 
-                cptr = cptr + 1
                 ligne = Fichier.ReadLine()
-                champcolor = ligne
-                champ = champcolor.Split("/")
+                champ = ligne.Split("/")
                 newBtn_Name = "Btn" & champ(0)
                 newName = champ(6)
 
@@ -712,9 +704,7 @@ Public Class Sound_Launcher
     Function Recup_Sons(ByVal Btn_Name As String)
         Dim Sound_Sons As String = "Aucun"
         Dim ligne As String
-        Dim Fichier As System.IO.StreamReader
-        Dim cptr = 0
-        Dim champcolor As String
+        Dim Fichier As System.IO.StreamReader = Nothing
         Dim champ() As String
         Dim newBtn_Name As String
         Dim newSons As String
@@ -722,10 +712,8 @@ Public Class Sound_Launcher
             Fichier = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
             While Fichier.Peek <> -1
 
-                cptr = cptr + 1
                 ligne = Fichier.ReadLine()
-                champcolor = ligne
-                champ = champcolor.Split("/")
+                champ = ligne.Split("/")
                 newBtn_Name = "Btn" & champ(0)
                 newSons = champ(4)
 
@@ -748,9 +736,7 @@ Public Class Sound_Launcher
     Private Sub AffectSons(ByVal pButton As Button, ByVal e As EventArgs)
         Dim button_Name As String = pButton.Name
         Dim ligne As String
-        Dim cptr = 0
         Dim Fichier As System.IO.StreamReader
-        Dim champsons As String
         Dim newBtn_Name, newSons As String
         Dim champ() As String
 
@@ -758,10 +744,8 @@ Public Class Sound_Launcher
             Fichier = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
             While Fichier.Peek <> -1
 
-                cptr = cptr + 1
                 ligne = Fichier.ReadLine()
-                champsons = ligne
-                champ = champsons.Split("/")
+                champ = ligne.Split("/")
                 newBtn_Name = "Btn" & champ(0)
                 newSons = ""
                 Try
