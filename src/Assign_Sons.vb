@@ -6,7 +6,7 @@ Public Class Assign_Sons
     ''' The setting holds the button count and display type joined by a dot, so "12.x" gives Nb_Btn
     ''' 12 and Type_Affichage "x". Both parts must be present when the form is created.
     ''' </summary>
-    Dim Setting_Btn As String = My.Settings.Nb_Btn.ToString
+    Dim Setting_Btn As String = My.Settings.Nb_Btn
     Dim str() As Object = Setting_Btn.Split(".")
     Dim Nb_Btn As Integer = str(0)
     Dim Type_Affichage As String = str(1)

@@ -7,7 +7,7 @@ Public Class Sound_Launcher
     ''' My.Settings.Nb_Btn holds "count.layout", for example "20.h" gives Nb_Btn 20 and
     ''' Type_Affichage "h". The value must contain a dot, or str(1) does not exist.
     ''' </summary>
-    Dim Setting_Btn As String = My.Settings.Nb_Btn.ToString
+    Dim Setting_Btn As String = My.Settings.Nb_Btn
     Dim str As Object() = Setting_Btn.Split(".")
     Dim Nb_Btn As Integer = str(0)
     Dim Type_Affichage As String = str(1)
@@ -137,8 +137,7 @@ Public Class Sound_Launcher
     ''' Hides the 20 to 50 button layouts, leaving only the 10-button choices, and shows "Passer à
     ''' la version complète", which opens ValidProg.
     ''' </summary>
-    Private Function Lite()
-        Dim ReturnCode As String = ""
+    Private Sub Lite()
         ToolStripMenuItem_Hor_20.Visible = False
         ToolStripMenuItem_Hor_30.Visible = False
         ToolStripMenuItem_Hor_40.Visible = False
@@ -150,11 +149,8 @@ Public Class Sound_Launcher
         ToolStripMenuItem_Ver_50.Visible = False
 
         FullVersionToolStripMenuItem.Visible = True
-
-        Return ReturnCode
-    End Function
-    Private Function Full()
-        Dim ReturnCode As String = ""
+    End Sub
+    Private Sub Full()
         ToolStripMenuItem_Hor_20.Visible = True
         ToolStripMenuItem_Hor_30.Visible = True
         ToolStripMenuItem_Hor_40.Visible = True
@@ -166,9 +162,7 @@ Public Class Sound_Launcher
         ToolStripMenuItem_Ver_50.Visible = True
 
         FullVersionToolStripMenuItem.Visible = False
-
-        Return ReturnCode
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Each character of accent is replaced by the character at the same position in noAccent. Both
