@@ -511,7 +511,7 @@ Public Class Sound_Launcher
         TableLayoutPanel1.Controls.Clear()
 
         Dim count As Integer, rows As Double
-        Dim rownb, numberrows, nbbtnperrow, cpt, nbcol As Integer
+        Dim rownb, numberrows, btnindex, cpt, nbcol As Integer
         count = 0
         rows = 0.0
         numberrows = 0
@@ -559,8 +559,8 @@ Public Class Sound_Launcher
 
         For rownb = 0 To numberrows - 1
             If cpt < nbcol Then
-                For nbbtnperrow = 0 To Nb_Btn - 1
-                    count = nbbtnperrow + 1
+                For btnindex = 0 To Nb_Btn - 1
+                    count = btnindex + 1
                     Dim myButtonName As String = "Btn" & count
 
                     ' Create a new button
@@ -592,7 +592,7 @@ Public Class Sound_Launcher
                     myButton.Anchor = AnchorStyles.Right
                     myButton.Anchor = AnchorStyles.Top
 
-                    TableLayoutPanel1.Controls.Add(myButton, nbbtnperrow Mod nbcol, nbbtnperrow \ nbcol)
+                    TableLayoutPanel1.Controls.Add(myButton, btnindex Mod nbcol, btnindex \ nbcol)
                     cpt = cpt + 1
 
                 Next
