@@ -17,9 +17,8 @@ Public Class Assign_Sons
     End Sub
 
     Private Sub Assign_Sons_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer = 0
-        Dim Conf_Line, Strline, Sound_Script, Btn_Name, Btn_Color, Btn_Sound As String
-        Dim File As String = ""
+        Dim Conf_Line, Btn_Num, Btn_Name, Btn_Color, Btn_Sound As String
+        Dim Conf_File As String = ""
 
         Try
             ' The Lite file is preferred. Without it, the full edition's file is copied so
@@ -28,36 +27,34 @@ Public Class Assign_Sons
             If (My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg") = False) Then
                 If (My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher.cfg")) Then
                     System.IO.File.Copy(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher.cfg", My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg")
-                    File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
+                    Conf_File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
                 Else
-                    File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
-                    Dim fs2 As New System.IO.StreamWriter(File)
+                    Conf_File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
+                    Dim fs2 As New System.IO.StreamWriter(Conf_File)
                     fs2.Close()
                     System.IO.File.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg", My.Resources.SongListbak)
                 End If
             Else
-                File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
+                Conf_File = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Config_Sound_Launcher_Lite.cfg"
             End If
         Catch ex As Exception
             MessageBox.Show("Erreur lors de la création du fichier de configuration : " & ex.Message)
             Exit Sub
         End Try
 
-        Dim read As New System.IO.StreamReader(File)
+        Dim read As New System.IO.StreamReader(Conf_File)
         Do While read.Peek <> -1
-            i = i + 1
-            Strline = read.ReadLine
-            Conf_Line = Strline
+            Conf_Line = read.ReadLine
             ' Save joins fields with "//", so splitting on "/" leaves empty entries between them.
             ' For example, "3//Rouge//Aucun//Intro" puts the number at 0, the colour at 2, the
             ' sound at 4 and the name at 6.
             Dim strArray() As String = Conf_Line.Split("/")
-            Dim int As Integer = Val(strArray(0))
+            Dim Num As Integer = Val(strArray(0))
 
             ' The Lite edition lists only buttons 1 to 10. Lines for higher numbers never reach
             ' the grid, so saving rewrites the file without them.
-            If My.Settings.Full = 0 And int < 11 Then
-                Sound_Script = strArray(0)
+            If My.Settings.Full = 0 And Num < 11 Then
+                Btn_Num = strArray(0)
                 Btn_Name = ""
                 Btn_Color = ""
                 Btn_Sound = ""
@@ -80,9 +77,9 @@ Public Class Assign_Sons
                 Catch ex As Exception
                 End Try
 
-                Me.DataGridView1.Rows.Add(Sound_Script, Btn_Name, Btn_Color, Btn_Sound)
+                Me.DataGridView1.Rows.Add(Btn_Num, Btn_Name, Btn_Color, Btn_Sound)
             ElseIf My.Settings.Full = 1 Then
-                Sound_Script = strArray(0)
+                Btn_Num = strArray(0)
                 Btn_Name = ""
                 Btn_Color = ""
                 Btn_Sound = ""
@@ -102,15 +99,15 @@ Public Class Assign_Sons
                 Catch ex As Exception
                 End Try
 
-                Me.DataGridView1.Rows.Add(Sound_Script, Btn_Name, Btn_Color, Btn_Sound)
+                Me.DataGridView1.Rows.Add(Btn_Num, Btn_Name, Btn_Color, Btn_Sound)
             End If
         Loop
         read.Close()
     End Sub
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
-        If e.RowIndex >= 0 AndAlso Me.DataGridView1.Columns(e.ColumnIndex).Index = 3 Then
-            Dim iRow As Integer = Me.DataGridView1.Rows(e.RowIndex).Index
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = 3 Then
+            Dim iRow As Integer = e.RowIndex
             Dim myStream As Stream = Nothing
             Dim openFileDialog1 As New OpenFileDialog()
 
