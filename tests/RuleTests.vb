@@ -1,7 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' The rules that the jobs rest on: reading the config file, launching, and the activation check.
+''' The rules that the features rest on: reading the config file, launching, and the activation
+''' check.
 ''' </summary>
 <Collection("Program")>
 Public Class RuleTests

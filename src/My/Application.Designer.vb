@@ -1,6 +1,6 @@
 Namespace My
 
-    'The start: the program runs as a Windows Forms application whose main form is Sound_Launcher.
+    'The program runs as a Windows Forms application whose main form is Sound_Launcher.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

@@ -1,10 +1,10 @@
 Imports System.IO
 
 ''' <summary>
-''' One test for each job of the program, through its own forms.
+''' One test for each feature of the program, through its own forms.
 ''' </summary>
 <Collection("Program")>
-Public Class JobTests
+Public Class FeatureTests
 
     <Fact>
     Public Sub Start_BuildsTheGridFromTheSettingAndTheConfigFile()
@@ -138,7 +138,7 @@ Public Class JobTests
     Public Sub Settings_AreSavedForTheNextStart()
         ' The next start has only what this test saves.
         Dim local = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
-        For Each saved In Directory.GetDirectories(local).SelectMany(Function(company) Directory.GetDirectories(company, GetType(JobTests).Assembly.GetName().Name & "_*"))
+        For Each saved In Directory.GetDirectories(local).SelectMany(Function(company) Directory.GetDirectories(company, GetType(FeatureTests).Assembly.GetName().Name & "_*"))
             Directory.Delete(saved, True)
         Next
         Dim first As New My.MySettings()
